@@ -139,7 +139,7 @@ End Sub
             Dim checksx As String = infoREG.GetValue("checksum")
             Dim datexx As Date = infoREG.GetValue("install")
             ' Whole days left until the stored date; negative once it has passed.
-            freeTIME = DateDiff(DateInterval.Day, Now, datexx, 1, 1)
+            freeTIME = DateDiff(DateInterval.Day, Now, datexx, FirstDayOfWeek.Sunday, FirstWeekOfYear.Jan1)
             ' A "YesYes" status alone is not enough; the stored string must also equal the one
             ' just derived from this user's data path.
             registered = SuperX.Equals("YesYes") And checksx = dateformat
@@ -316,9 +316,9 @@ LaLaLa:
                             ' entries further on so they look different from player entries. The
                             ' later sets draw both with the same image.
                             If characterOffset < 50 Then
-                                .pic.Image = images.Images(CDbl(cells(x, y)) + characterOffset + 9)
+                                .pic.Image = images.Images(CInt(cells(x, y)) + characterOffset + 9)
                             Else
-                                .pic.Image = images.Images(CDbl(cells(x, y)) + characterOffset)
+                                .pic.Image = images.Images(CInt(cells(x, y)) + characterOffset)
                             End If
                             .val = CInt("0" & Trim(cells(x, y)))
                         ElseIf cells(x, y) = "" Then
@@ -329,7 +329,7 @@ LaLaLa:
                             ' A player entry is compared with the solution block 12 rows down and
                             ' 22 columns across; any mismatch sets notunique.
                             notunique = notunique Or (cells(x, y) <> cells(x + 12, y + 22))
-                            .pic.Image = images.Images(CDbl(cells(x, y)) + characterOffset)
+                            .pic.Image = images.Images(CInt(cells(x, y)) + characterOffset)
                             .val = CInt("0" & Trim(cells(x, y)))
                         End If
                     End With
@@ -1067,7 +1067,7 @@ Startagain:
         For i = 14 To 22
             For j = 24 To 32
                 With grid(i - 13, j - 23)
-                    .pic.Image = images.Images(CDbl(cells(i, j)) + characterOffset)
+                    .pic.Image = images.Images(CInt(cells(i, j)) + characterOffset)
                 End With
             Next j
         Next i
