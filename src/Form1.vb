@@ -1140,7 +1140,7 @@ Startagain:
 
         ch = Rnd() * 11
         ch = ch + 1
-        While ch > 0
+        While ch >= 0
             For x = 2 To 10 ' row
                 For y = 24 To 32  ' column
                     If checkDisQuietly(x, y) Then
@@ -1161,7 +1161,7 @@ Startagain:
             If Not foundSquare Then Exit While
         End While
         ch = Rnd() * 11 + 1
-        While ch > 0
+        While ch >= 0
             For x = 2 To 10 ' row
                 For y = 24 To 32  ' column
                     If checkDisQuietly(x, y) Then
