@@ -647,10 +647,12 @@ popcandle:
 
     ''' <summary>
     ''' Applies deduction until it stalls, then fixes the square with the fewest candidates to one
-    ''' of them at random and recurses. Guesses are never undone here; GenerateRandomPuzzle checks
-    ''' the finished grid and starts over when it does not add up.
+    ''' of them, starting at a random one, and recurses. A guess that leads to a repeated digit or
+    ''' to an empty square with no candidate is undone and the next candidate is tried. True once
+    ''' the grid is full and valid; False, with the grid as this pass's deduction left it, when no
+    ''' candidate works.
     ''' </summary>
-    Public Sub SolveGridFully()
+    Public Function SolveGridFully() As Boolean
         putIN = True
         While putIN
 
@@ -658,6 +660,7 @@ popcandle:
             PutInKnownValues()
         End While
         Dim x, y, c, rx, ry As Integer
+        If Not GridConsistent() Then Return False
         c = 10
         For x = 1 To 9
             For y = 1 To 9
@@ -670,12 +673,45 @@ popcandle:
         Next x
         ' c still 10 means no square had candidates left, which ends the recursion.
         If c <> 10 Then
-            ' Cut to one character, the square is now a naked single that the next deduction pass
-            ' copies into the playing grid.
-            cells(rx, ry) = Mid(cells(rx, ry), Int(Rnd() * Len(cells(rx, ry))) + 1, 1)
-            SolveGridFully()
+            Dim saved As String(,) = cells.Clone()
+            Dim r As Integer = Int(Rnd() * c)
+            For x = 0 To c - 1
+                Array.Copy(saved, cells, saved.Length)
+                ' Cut to one character, the square is now a naked single that the next deduction
+                ' pass copies into the playing grid.
+                cells(rx, ry) = Mid(saved(rx, ry), (r + x) Mod c + 1, 1)
+                If SolveGridFully() Then Return True
+            Next x
+            Array.Copy(saved, cells, saved.Length)
+            Return False
         End If
-    End Sub
+        Return True
+    End Function
+
+    ''' <summary>
+    ''' False when a digit repeats in a row, column or box of the playing grid, or an empty square
+    ''' has no candidate left. (i + 1) \ 3 gives the box band: 1 for rows 2-4, 2 for 5-7, 3 for
+    ''' 8-10, and the same for columns.
+    ''' </summary>
+    Private Function GridConsistent() As Boolean
+        Dim i, j, k, l As Integer
+        For i = 2 To 10
+            For j = 2 To 10
+                If cells(i, j) = "" Then
+                    If cells(i, j + 22) = "" Then Return False
+                Else
+                    For k = 2 To 10
+                        For l = 2 To 10
+                            If (k <> i Or l <> j) And (k = i Or l = j Or ((k + 1) \ 3 = (i + 1) \ 3 And (l + 1) \ 3 = (j + 1) \ 3)) Then
+                                If cells(k, l) = cells(i, j) Then Return False
+                            End If
+                        Next l
+                    Next k
+                End If
+            Next j
+        Next i
+        Return True
+    End Function
 
     ''' <summary>
     ''' Builds a new puzzle from a random diagonal seed, solved out, then blanks squares at random.
@@ -1008,7 +1044,7 @@ Startagain:
 
     ''' <summary>
     ''' Entering solver mode clears every given flag so all squares can be typed into. Leaving it
-    ''' turns every non-zero square into a given.
+    ''' turns every non-zero square into a given and stores the solution of that puzzle.
     ''' </summary>
     Private Sub MenuItem12_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem12.Click
         ' toggle button between
@@ -1051,10 +1087,19 @@ Startagain:
                     grid(i, j).original = (grid(i, j).val <> 0)
                 Next j
             Next i
+            ' The typed puzzle is solved once for the solution that the finished board, the hint and
+            ' the flash are checked against; Restart then clears the solved squares again.
+            getOPTIONS()
+            If SolveGridFully() Then SaveSolution()
+            MenuItem18_Click(sender, e)
+            ' Puzzle mode shows the level's title again.
+            If MenuItem19.Checked Then MenuItem19_Click(sender, e)
+            If MenuItem20.Checked Then MenuItem20_Click(sender, e)
+            If MenuItem21.Checked Then MenuItem21_Click(sender, e)
 
         End If
 
-        Me.Text = "Solver Mode!"
+        If buttonSolve.Visible Then Me.Text = "Solver Mode!"
     End Sub
 
     ''' <summary>
@@ -1228,10 +1273,11 @@ GetOut:
 
     ''' <summary>
     ''' Candidates are rebuilt first so a grid typed in solver mode has them before solving starts.
+    ''' A solved grid is stored as the solution, which RedrawGrids checks the squares against.
     ''' </summary>
     Private Sub buttonSolve_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles buttonSolve.Click
         getOPTIONS()
-        SolveGridFully()
+        If SolveGridFully() Then SaveSolution()
         RedrawGrids()
     End Sub
 

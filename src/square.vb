@@ -15,7 +15,6 @@ Public Class square
             Dim adk As Long = minis(6).Minipic.Top + minis(6).Minipic.Height / 2
             Dim mast As Long = minis(3).Minipic.Left - gapee / 2
 
-            DISPLAYMINIS = False
             For q As Integer = 0 To 9
                 minis(q).Minipic.Visible = True
                 ' Every mini shifts by the same offset from where it currently sits, so the picker

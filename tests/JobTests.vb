@@ -36,6 +36,28 @@ Public Class JobTests
             Next
             Assert.Equal(g.Blanks().Count & " Squares To Go!", g.Window.lblNumToFind.Text)
             Assert.StartsWith("Puzzle Rating - ", g.Window.lbToughness.Text)
+
+            ' New Game solves out a diagonal of nine digits; with Rnd seeded so, its first guesses
+            ' go wrong and have to be undone.
+            Array.Clear(cells, 0, cells.Length)
+            For i = 2 To 10
+                cells(i, i) = CStr(i - 1)
+            Next
+            Rnd(-1)
+            Randomize(22)
+            g.Window.getOPTIONS()
+            g.Window.SolveGridFully()
+            For u = 0 To 8
+                Dim row = "", col = "", box = ""
+                For k = 0 To 8
+                    row &= cells(u + 2, k + 2)
+                    col &= cells(k + 2, u + 2)
+                    box &= cells((u \ 3) * 3 + k \ 3 + 2, (u Mod 3) * 3 + k Mod 3 + 2)
+                Next
+                For Each unit In {row, col, box}
+                    Assert.Equal("123456789", String.Concat(unit.OrderBy(Function(ch) ch)))
+                Next
+            Next
         End Using
     End Sub
 
