@@ -528,7 +528,7 @@ LaLaLa:
         Dim i, j As Integer
         lbDifficulty.Text = "?"
         Refresh()
-        Dim curl As Integer = -1
+        Dim rating As Integer = -1
         Dim c As Integer = 0
         putIN = True
         While putIN
@@ -543,14 +543,14 @@ LaLaLa:
                     ' Setting both counters past 10 ends both loops at the first blank.
                     i = 100
                     j = 100
-                    curl = 0
+                    rating = 0
                 End If
             Next j
         Next i
-        If curl < 0 Then
-            curl = c
-            lbDifficulty.Text = CStr(curl)
-            cells(15, 32) = CStr(curl)
+        If rating < 0 Then
+            rating = c
+            lbDifficulty.Text = CStr(rating)
+            cells(15, 32) = CStr(rating)
             c = 100
         End If
     End Sub
@@ -616,7 +616,7 @@ LaLaLa:
                             ek = 7
                         End If
                         If ek <> 6 Then cells(y, x) = Trim(Str(k))
-                        If ek = 2 Then GoTo popcandle
+                        If ek = 2 Then GoTo FinalRating
 
                     End If
                     l = cells(36 - y, 12 - x)
@@ -630,7 +630,7 @@ LaLaLa:
                             ek = 7
                         End If
                         If ek <> 6 Then cells(36 - y, 12 - x) = Trim(Str(k))
-                        If ek = 2 Then GoTo popcandle
+                        If ek = 2 Then GoTo FinalRating
 
                     End If
 
@@ -639,7 +639,7 @@ LaLaLa:
         End If
 ' The final rating leaves the solved grid in the playing rows for SaveSolution to store. Callers
 ' run copyUpPuzzle afterwards to show the puzzle again.
-popcandle:
+FinalRating:
         copyUpPuzzle()
         testDifficulty()
         SaveSolution()
