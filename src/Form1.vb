@@ -247,7 +247,7 @@ LaLaLa:
         For i = 0 To 9
             minis(i) = New miniSquare
             minis(i).Minipic = New PictureBox
-            minis(i).val = Str(i)
+            minis(i).val = i
         Next i
         minis(1).Minipic = PictureBox1
         minis(2).Minipic = PictureBox2
@@ -339,7 +339,7 @@ LaLaLa:
             If Not flashing Then
                 If buttonSolve.Visible Then
                     If blanks > 0 Then
-                        lblNumToFind.Text = CStr(blanks) & ""
+                        lblNumToFind.Text = CStr(blanks)
                     Else
                         If notunique Then
                             lblNumToFind.Text = "No unique solution can be found !?"
@@ -1334,8 +1334,7 @@ GetOut:
             ' The header line is read and dropped; the rest must follow the order MenuItem22
             ' wrote.
             Dim filereader As New System.IO.StreamReader("SUDOKUSG.SAV")
-            Dim temp As String
-            temp = filereader.ReadLine()
+            filereader.ReadLine()
             ' read the original puzzle and playing puzzle
             For i = 1 To 50
                 For j = 1 To 50
@@ -1345,18 +1344,12 @@ GetOut:
             ' read the grid too
             For i = 1 To 9
                 For j = 1 To 9
-                    temp = filereader.ReadLine()
-                    grid(i, j).val = CInt(temp)
-                    temp = filereader.ReadLine()
-                    grid(i, j).original = CBool(temp)
-                    temp = filereader.ReadLine()
-                    grid(i, j).current = CInt(temp)
-                    temp = filereader.ReadLine()
-                    grid(i, j).answer = CInt(temp)
-                    temp = filereader.ReadLine()
-                    grid(i, j).x = CLng(temp)
-                    temp = filereader.ReadLine()
-                    grid(i, j).y = CLng(temp)
+                    grid(i, j).val = CInt(filereader.ReadLine())
+                    grid(i, j).original = CBool(filereader.ReadLine())
+                    grid(i, j).current = CInt(filereader.ReadLine())
+                    grid(i, j).answer = CInt(filereader.ReadLine())
+                    grid(i, j).x = CLng(filereader.ReadLine())
+                    grid(i, j).y = CLng(filereader.ReadLine())
                 Next j
             Next i
             filereader.Close()
