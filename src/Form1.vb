@@ -563,7 +563,7 @@ LaLaLa:
     ''' otherwise rows are stepped by i as well.
     ''' </summary>
     Private Sub MakeTough(ByVal i As Integer)
-        Dim ek, k As Integer
+        Dim removalOutcome, k As Integer
         Dim x, y, rr As Integer
         Dim l As String
 
@@ -579,12 +579,12 @@ LaLaLa:
                         ' fills in the playing grid.
                         copyUpPuzzle()
                         testDifficulty()
-                        ek = 6
+                        removalOutcome = 6
                         ' "?" means deduction got stuck, so the digit is put back.
                         If lbDifficulty.Text = "?" Then
-                            ek = 7
+                            removalOutcome = 7
                         End If
-                        If ek <> 6 Then cells(y, x) = Trim(Str(k))
+                        If removalOutcome <> 6 Then cells(y, x) = Trim(Str(k))
                     End If
                     l = cells(36 - y, 12 - x)
                     If l <> "" Then
@@ -592,11 +592,11 @@ LaLaLa:
                         cells(36 - y, 12 - x) = ""
                         copyUpPuzzle()
                         testDifficulty()
-                        ek = 6
+                        removalOutcome = 6
                         If lbDifficulty.Text = "?" Then
-                            ek = 7
+                            removalOutcome = 7
                         End If
-                        If ek <> 6 Then cells(36 - y, 12 - x) = Trim(Str(k))
+                        If removalOutcome <> 6 Then cells(36 - y, 12 - x) = Trim(Str(k))
                     End If
 
                 Next x
@@ -611,12 +611,12 @@ LaLaLa:
                         cells(y, x) = ""
                         copyUpPuzzle()
                         testDifficulty()
-                        ek = 6
+                        removalOutcome = 6
                         If lbDifficulty.Text = "?" Then
-                            ek = 7
+                            removalOutcome = 7
                         End If
-                        If ek <> 6 Then cells(y, x) = Trim(Str(k))
-                        If ek = 2 Then GoTo FinalRating
+                        If removalOutcome <> 6 Then cells(y, x) = Trim(Str(k))
+                        If removalOutcome = 2 Then GoTo FinalRating
 
                     End If
                     l = cells(36 - y, 12 - x)
@@ -625,12 +625,12 @@ LaLaLa:
                         cells(36 - y, 12 - x) = ""
                         copyUpPuzzle()
                         testDifficulty()
-                        ek = 6
+                        removalOutcome = 6
                         If lbDifficulty.Text = "?" Then
-                            ek = 7
+                            removalOutcome = 7
                         End If
-                        If ek <> 6 Then cells(36 - y, 12 - x) = Trim(Str(k))
-                        If ek = 2 Then GoTo FinalRating
+                        If removalOutcome <> 6 Then cells(36 - y, 12 - x) = Trim(Str(k))
+                        If removalOutcome = 2 Then GoTo FinalRating
 
                     End If
 
